@@ -402,7 +402,10 @@ Public Class MKFaenge
             ' FB is removed first because both lines use CurrentCell.RowIndex, which points at
             ' this row until the grid row itself is removed.
             FB.RemoveAt(DGBesuche.CurrentCell.RowIndex)
+            ' As with Rows.Clear, the removed row is neither checked nor copied back into FB.
+            ClearRowBesuche = True
             DGBesuche.Rows.RemoveAt(DGBesuche.CurrentCell.RowIndex)
+            ClearRowBesuche = False
             Modified = True
             FaengeAnzeigen(0)
         Else
@@ -497,7 +500,7 @@ Public Class MKFaenge
         If DGBesuche.Rows.Count > 0 Then
             ' The pick is written back as a short date string, the form that RowValidating later
             ' converts.
-            DGBesuche.SelectedCells(0).Value = Calender.SelectionStart.ToShortDateString
+            DGBesuche.CurrentCell.Value = Calender.SelectionStart.ToShortDateString
 
         End If
     End Sub
@@ -586,11 +589,13 @@ Public Class MKFaenge
         End If
     End Sub
 
-    Private Sub DGFaenge_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGFaenge.CellValidated
+    Private Sub DGFaenge_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGFaenge.CellValidated, DGFaenge.CellEndEdit
         If DGFaenge.Rows.Count > 0 Then
             If e.ColumnIndex = 2 Then
                 ' The weight follows every validated length change and overwrites any typed
                 ' weight. It uses the species in column 1, so an unknown species gives 0.
+                ' CellEndEdit follows the commit of the typed length, which Mono's CellValidated
+                ' precedes.
                 DGFaenge.Rows(e.RowIndex).Cells(3).Value = GewichtBerechnen(DGFaenge.Rows(e.RowIndex).Cells(1).Value, DGFaenge.Rows(e.RowIndex).Cells(2).Value)
             End If
         End If
@@ -624,7 +629,9 @@ Public Class MKFaenge
     Private Sub BuRemoveFisch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuRemoveFisch.Click
         If DGFaenge.Rows.Count > 0 Then
             FB(DGBesuche.CurrentCell.RowIndex).FaengeCol.RemoveAt(DGFaenge.CurrentCell.RowIndex)
+            ClearRowFaenge = True
             DGFaenge.Rows.RemoveAt(DGFaenge.CurrentCell.RowIndex)
+            ClearRowFaenge = False
             Modified = True
             If Not FB(DGBesuche.CurrentCell.RowIndex).FaengeCol Is Nothing Then
                 DGBesuche.Rows(DGBesuche.CurrentCell.RowIndex).Cells(4).Value = FB(DGBesuche.CurrentCell.RowIndex).FaengeCol.Count
@@ -633,6 +640,25 @@ Public Class MKFaenge
             Call FehlermeldungAnzeigen(Nothing, 0, 0, "Zum Löschen eine Zeile markieren")
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Mono's DataGridView raises no RowValidating and RowValidated. There RowLeave, raised after
+    ''' the edit is committed whenever the current cell moves, runs both, and the row is stored
+    ''' only when its checks pass; a failed check can't keep the focus in the row.
+    ''' </summary>
+    Private Sub DGBesuche_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGBesuche.RowLeave
+        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        Dim Pruefung As New DataGridViewCellCancelEventArgs(e.ColumnIndex, e.RowIndex)
+        Call DGBesuche_RowValidating(sender, Pruefung)
+        If Not Pruefung.Cancel Then Call DGBesuche_RowValidated(sender, e)
+    End Sub
+
+    Private Sub DGFaenge_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGFaenge.RowLeave
+        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        Dim Pruefung As New DataGridViewCellCancelEventArgs(e.ColumnIndex, e.RowIndex)
+        Call DGFaenge_RowValidating(sender, Pruefung)
+        If Not Pruefung.Cancel Then Call DGFaenge_RowValidated(sender, e)
     End Sub
 
     Private Sub DGFaenge_RowValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGFaenge.RowValidated
