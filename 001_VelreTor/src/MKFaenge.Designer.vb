@@ -468,6 +468,7 @@ Partial Class MKFaenge
         Me.PbBild.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.PbBild.TabIndex = 13
         Me.PbBild.TabStop = False
+        Me.PbBild.WaitOnLoad = True
         Me.ToolTip1.SetToolTip(Me.PbBild, "Doppelt klicken um das Bild zu übernehmen")
         '
         'ToolStrip1

@@ -779,7 +779,7 @@ Public Class MKFaenge
         If DGFaenge.Rows(RowIdx).Cells(6).Value <> "" Then
             ' Column 6 holds only the file name, and the folder is always taken from
             ' FB.Bilderkatalog. Changing the folder therefore changes which file is shown.
-            PbBild.ImageLocation = FB.Bilderkatalog & "\" & DGFaenge.Rows(RowIdx).Cells(6).Value
+            PbBild.ImageLocation = IO.Path.Combine(FB.Bilderkatalog, DGFaenge.Rows(RowIdx).Cells(6).Value)
             PbBild.Show()
             BuAnzeigewechsel.Visible = True
             Exit Sub
