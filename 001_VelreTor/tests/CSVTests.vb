@@ -1,15 +1,6 @@
 Imports System.IO
 
 Public Class CSVTests
-    Private Function Datei(ByVal Filename As String, ByVal Daten As Besuche) As CSV
-        ' set up as MKFaenge.Laden does
-        Dim CSVDaten As New CSV
-        CSVDaten.Trennzeichen = ";"c
-        CSVDaten.Filename = Filename
-        CSVDaten.Daten = Daten
-        Return CSVDaten
-    End Function
-
     <Fact>
     Public Sub SichernUndLadenGibtBesucheUndFaengeInIhrerReihenfolgeZurueck()
         Dim Pfad As String = Ordner()
@@ -21,7 +12,7 @@ Public Class CSVTests
 
         Dim Daten As New Besuche
         Daten.Add(New Besuch)
-        Assert.Equal(0, Datei(Gesichert, Daten).LadenKomplett())
+        Assert.Equal(0, CSVDatei(Gesichert, Daten).LadenKomplett())
 
         Assert.Equal("/bilder", Daten.Bilderkatalog)
         Assert.Equal(2, Daten.Count)
@@ -47,9 +38,9 @@ Public Class CSVTests
     Public Sub OhneDateinamenWirdNichtsGeschriebenUndNichtsGelesen()
         Dim Daten As New Besuche
         Daten.Add(New Besuch)
-        Datei("", Daten).SpeichernKomplett()
-        Assert.Equal(1, Datei("", Daten).LadenKomplett())
-        Assert.Equal(1, Datei(Path.Combine(Ordner(), "fehlt.csv"), Daten).LadenKomplett())
+        CSVDatei("", Daten).SpeichernKomplett()
+        Assert.Equal(1, CSVDatei("", Daten).LadenKomplett())
+        Assert.Equal(1, CSVDatei(Path.Combine(Ordner(), "fehlt.csv"), Daten).LadenKomplett())
         Assert.Equal(0, Daten.Count)
     End Sub
 
@@ -61,6 +52,6 @@ Public Class CSVTests
     Public Sub EineFehlerhafteZeileGibt2(ByVal Zeile As String)
         Dim Gesichert As String = Path.Combine(Ordner(), "Faenge.csv")
         File.WriteAllLines(Gesichert, New String() {"Bilderkatalog;", Zeile, "Besuch;2.4.2009;See;8:00;12:00;False"})
-        Assert.Equal(2, Datei(Gesichert, New Besuche).LadenKomplett())
+        Assert.Equal(2, CSVDatei(Gesichert, New Besuche).LadenKomplett())
     End Sub
 End Class

@@ -59,12 +59,20 @@ Module Hilfe
         For i As Integer = Besuche.Length - 1 To 0 Step -1
             Daten.Add(Besuche(i))
         Next
-        Dim Datei As New CSV
-        Datei.Trennzeichen = ";"c
-        Datei.Filename = Path.Combine(Pfad, "Faenge.csv")
-        Datei.Daten = Daten
+        Dim Datei As CSV = CSVDatei(Path.Combine(Pfad, "Faenge.csv"), Daten)
         Datei.SpeichernKomplett()
         Return Datei.Filename
+    End Function
+
+    ''' <summary>
+    ''' The data file set up as MKFaenge.Laden does.
+    ''' </summary>
+    Public Function CSVDatei(ByVal Filename As String, ByVal Daten As Besuche) As CSV
+        Dim CSVDaten As New CSV
+        CSVDaten.Trennzeichen = ";"c
+        CSVDaten.Filename = Filename
+        CSVDaten.Daten = Daten
+        Return CSVDaten
     End Function
 
     ''' <summary>

@@ -14,11 +14,7 @@ Public Class TabellenTests
 
     Private Function Gesichert() As Besuche
         Dim Daten As New Besuche
-        Dim CSVDaten As New CSV
-        CSVDaten.Trennzeichen = ";"c
-        CSVDaten.Filename = Datei
-        CSVDaten.Daten = Daten
-        Assert.Equal(0, CSVDaten.LadenKomplett())
+        Assert.Equal(0, CSVDatei(Datei, Daten).LadenKomplett())
         Return Daten
     End Function
 
