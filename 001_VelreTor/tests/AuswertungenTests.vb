@@ -1,7 +1,6 @@
 Public Class AuswertungenTests
     Private Function Zelle(ByVal Tabelle As PVTabelleCl, ByVal Zeile As Integer, ByVal Spalte As Integer) As Integer()
-        Dim Werte As Wertecl = Tabelle(Zeile).Spalten(Spalte).Werte
-        Return New Integer() {Werte(0), Werte(1)}
+        Return Summe(Tabelle(Zeile).Spalten(Spalte).Werte)
     End Function
 
     Private Function Summe(ByVal Werte As Wertecl) As Integer()
