@@ -11,9 +11,13 @@ Public Class Besuchsliste
             ' The values must stay in the order of Wertenamen: a count of 1 per visit, then hours.
             w.add(1)
             Dim end1 As New DateTime
-            end1 = DateTime.Parse(z.Endezeit)
             Dim start1 As New DateTime
-            start1 = DateTime.Parse(z.Startzeit)
+            ' Hours only when both times are given: a visit without start or end, such as one
+            ' still active, counts with 0 hours.
+            If z.Startzeit <> "" And z.Endezeit <> "" Then
+                end1 = DateTime.Parse(z.Endezeit)
+                start1 = DateTime.Parse(z.Startzeit)
+            End If
             Dim diff As TimeSpan
             diff = end1.Subtract(start1)
             ' CInt rounds to the nearest whole hour, and ties go to even: 2.5 h becomes 2 and 3.5

@@ -11,7 +11,9 @@ Public Class AuswertungenTests
         Einstellungen(DatenDatei(Pfad, Pfad,
             NeuerBesuch("2.4.2009", "See", "8:00", "12:00", NeuerFang("8:34", "Hecht", 40, 900), NeuerFang("9:10", "Hecht", 35, 500)),
             NeuerBesuch("1.4.2009", "Fluss", "7:00", "8:00", NeuerFang("7:15", "Zander", 45, 1200)),
-            NeuerBesuch("31.3.2009", "See", "18:00", "20:00")), "See", "Fluss")
+            NeuerBesuch("31.3.2009", "See", "18:00", "20:00"),
+            NeuerBesuch("30.3.2009", "Fluss", "15:00", ""),
+            NeuerBesuch("29.3.2009", "See", "", "")), "See", "Fluss")
         Return Hilfe.Starten()
     End Function
 
@@ -50,10 +52,11 @@ Public Class AuswertungenTests
                                   End Sub)
         Form.ToolStripButtonBesuche.PerformClick()
 
+        ' a visit without end or without any time counts with 0 hours
         Assert.Equal("See", Tabelle(0).Zeilenname)
-        Assert.Equal({2, 6}, Zelle(Tabelle, 0, 0))
+        Assert.Equal({3, 6}, Zelle(Tabelle, 0, 0))
         Assert.Equal("Fluss", Tabelle(1).Zeilenname)
-        Assert.Equal({1, 1}, Zelle(Tabelle, 1, 0))
-        Assert.Equal({3, 7}, Summe(Tabelle.SummeDerSpalten.SummenDerZeile.Werte))
+        Assert.Equal({2, 1}, Zelle(Tabelle, 1, 0))
+        Assert.Equal({5, 7}, Summe(Tabelle.SummeDerSpalten.SummenDerZeile.Werte))
     End Sub
 End Class
