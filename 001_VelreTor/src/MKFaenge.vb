@@ -203,6 +203,8 @@ Public Class MKFaenge
             Calender.Visible = False
             Modified = False
             FB.Bilderkatalog = ""
+            ' Neuesfile wrote the old logbook into the new file; it now holds the empty one.
+            CSVDaten.SpeichernKomplett()
             Call FehlermeldungAnzeigen(Nothing, 0, 0, "Es ist noch kein Katalog für die Bilder eingestellt. Bitte bei Einstellungen wählen")
 
             ' Bilder is rebuilt for the same reason as in Laden: the picture buttons expect an
