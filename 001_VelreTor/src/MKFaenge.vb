@@ -281,13 +281,13 @@ Public Class MKFaenge
         CSVDaten.Filename = einst.Datei
         CSVDaten.Daten = FB
         Ret = CSVDaten.LadenKomplett()
+        ' Bilder is created even without a folder, also when the file is missing or faulty,
+        ' because BuBildSuchen_Click and BuNaechstes_Click use it without a Nothing check.
+        Bilder = New BilderCl("c:")
         Select Case Ret
             Case 0
                 If FB.Bilderkatalog = "" Then
                     Call FehlermeldungAnzeigen(Nothing, 0, 0, "Es ist noch kein Katalog für die Bilder eingestellt. Bitte bei Einstellungen wählen")
-                    ' Bilder is created even without a folder, because BuBildSuchen_Click and
-                    ' BuNaechstes_Click use it without a Nothing check.
-                    Bilder = New BilderCl("c:")
                 Else
                     Bilder = New BilderCl(FB.Bilderkatalog)
                     Call FehlermeldungLoeschen(Nothing, 0)

@@ -18,6 +18,18 @@ Public Class BilderTests
     End Sub
 
     <Fact>
+    Public Sub OhneDatendateiFindetDieSucheKeinBild()
+        Einstellungen(Nothing)
+        Dim Form As MKFaenge = Starten()
+        Form.BuAddBesuch.PerformClick()
+        Form.BuAddFisch.PerformClick()
+        Form.DGFaenge.CurrentCell = Form.DGFaenge.Rows(0).Cells(6)
+        Ausloesen(Form.DGFaenge, "OnCellClick", New DataGridViewCellEventArgs(6, 0))
+        Form.BuBildSuchen.PerformClick()
+        Assert.Equal("kein Bild gefunden", Form.LaDatum.Text)
+    End Sub
+
+    <Fact>
     Public Sub DieSucheFindetBilderNachDemAufnahmedatumUndDerDoppelklickUebernimmtEines()
         Dim Pfad As String = Ordner()
         Bild(Path.Combine(Pfad, "alt.jpg"), "2009:03:31 18:00:00")
