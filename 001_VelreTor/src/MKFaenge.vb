@@ -780,10 +780,17 @@ Public Class MKFaenge
 
         If DGFaenge.Rows(RowIdx).Cells(6).Value <> "" Then
             ' Column 6 holds only the file name, and the folder is always taken from
-            ' FB.Bilderkatalog. Changing the folder therefore changes which file is shown.
-            PbBild.ImageLocation = IO.Path.Combine(FB.Bilderkatalog, DGFaenge.Rows(RowIdx).Cells(6).Value)
+            ' FB.Bilderkatalog. Changing the folder therefore changes which file is shown. A file
+            ' that can't be loaded there shows the error image.
+            Try
+                PbBild.ImageLocation = IO.Path.Combine(FB.Bilderkatalog, DGFaenge.Rows(RowIdx).Cells(6).Value)
+            Catch ex As Exception
+                PbBild.Image = PbBild.ErrorImage
+            End Try
             PbBild.Show()
             BuAnzeigewechsel.Visible = True
+            ' Under Mono the button would otherwise lie below the picture.
+            BuAnzeigewechsel.BringToFront()
             Exit Sub
         End If
 

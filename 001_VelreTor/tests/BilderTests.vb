@@ -18,6 +18,17 @@ Public Class BilderTests
     End Sub
 
     <Fact>
+    Public Sub EinFehlendesBildZeigtDasFehlerbild()
+        Dim Pfad As String = Ordner()
+        Einstellungen(DatenDatei(Pfad, Pfad,
+            NeuerBesuch("2.4.2009", "See", "8:00", "12:00", NeuerFang("8:34", "Hecht", 40, 900, "fehlt.jpg"))), "See")
+        Dim Form As MKFaenge = Starten()
+
+        Assert.Equal(1, Form.DGFaenge.Rows.Count)
+        Assert.Same(Form.PbBild.ErrorImage, Form.PbBild.Image)
+    End Sub
+
+    <Fact>
     Public Sub OhneDatendateiFindetDieSucheKeinBild()
         Einstellungen(Nothing)
         Dim Form As MKFaenge = Starten()
