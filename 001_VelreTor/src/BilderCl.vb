@@ -49,6 +49,7 @@ Friend Class BilderCl
         Dim BildFile As BildStr
         Dim strFile(100) As String
         Dim propItem(256) As System.Drawing.Imaging.PropertyItem
+        Dim Datumseintrag As System.Drawing.Imaging.PropertyItem
         Dim mystr As String
         Dim Einzelbild As Bitmap
         Dim i As Integer
@@ -69,13 +70,17 @@ Friend Class BilderCl
             If Datuminfo.Extension = ".jpg" Or Datuminfo.Extension = ".JPG" Then
                 Einzelbild = New Bitmap(Dateiname)
                 propItem = Einzelbild.PropertyItems
+                Einzelbild.Dispose()
                 mystr = ""
+                ' A picture without a date tag gets none, not the one of the picture before.
+                BildFile = New BildStr
                 ' selektiere die Bilder des Fanges nach gewaehlten des Datums
-                If propItem.Length > 6 Then
-                    ' The seventh property item is read one byte per character and must be in the
+                Datumseintrag = Array.Find(propItem, Function(p) p.Id = &H132)
+                If Not Datumseintrag Is Nothing Then
+                    ' The DateTime tag (&H132) is read one byte per character and must be in the
                     ' form ConvertDate parses.
-                    For i = 0 To propItem(6).Len - 1
-                        mystr &= Chr(propItem(6).Value(i))
+                    For i = 0 To Datumseintrag.Len - 1
+                        mystr &= Chr(Datumseintrag.Value(i))
                     Next
                     BildFile.Aufnahmezeit = ConvertDate(mystr)
                 End If

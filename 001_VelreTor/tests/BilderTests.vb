@@ -41,6 +41,28 @@ Public Class BilderTests
     End Sub
 
     <Fact>
+    Public Sub DieSucheLiestJedesBildNachSeinemEigenenDatumseintrag()
+        Dim Pfad As String = Ordner()
+        Bild(Path.Combine(Pfad, "kamera.jpg"), "2009:04:01 08:34:00")
+        ' one picture without any date, one whose date is its only tag
+        Call New Bitmap(20, 10).Save(Path.Combine(Pfad, "ohnedatum.jpg"), Imaging.ImageFormat.Jpeg)
+        Bild(Path.Combine(Pfad, "nurdatum.jpg"), "2009:04:01 09:00:00", True)
+        Einstellungen(DatenDatei(Pfad, Pfad,
+            NeuerBesuch("1.4.2009", "See", "8:00", "12:00", NeuerFang("8:34", "Hecht", 40, 900))), "See")
+        Dim Form As MKFaenge = Starten()
+        Form.DGFaenge.CurrentCell = Form.DGFaenge.Rows(0).Cells(6)
+        Ausloesen(Form.DGFaenge, "OnCellClick", New DataGridViewCellEventArgs(6, 0))
+        Form.CbFilter.Text = "gleiches Datum"
+        Form.BuBildSuchen.PerformClick()
+        Dim Gefunden As New List(Of String)
+        For i As Integer = 1 To 3
+            Gefunden.Add(Path.GetFileName(Form.PbBild.ImageLocation))
+            Form.BuNaechstes.PerformClick()
+        Next
+        Assert.Equal({"kamera.jpg", "nurdatum.jpg"}, Gefunden.Distinct().OrderBy(Function(b) b).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub DieSucheFindetBilderNachDemAufnahmedatumUndDerDoppelklickUebernimmtEines()
         Dim Pfad As String = Ordner()
         Bild(Path.Combine(Pfad, "alt.jpg"), "2009:03:31 18:00:00")

@@ -132,7 +132,7 @@ End Module
 
 ''' <summary>
 ''' JPEG pictures with an EXIF date, whose tags stand in the order of a camera's, so that the date
-''' is the seventh property item.
+''' is the seventh property item, or with the date as their only tag.
 ''' </summary>
 Module Bilder
     Private Sub Eintrag(ByVal Tiff As IO.BinaryWriter, ByVal Tag As Short, ByVal Typ As Short, ByVal Anzahl As Integer, ByVal Wert As Integer)
@@ -142,24 +142,30 @@ Module Bilder
         Tiff.Write(Wert)
     End Sub
 
-    Public Sub Bild(ByVal Datei As String, ByVal Aufnahmezeit As String)
+    Public Sub Bild(ByVal Datei As String, ByVal Aufnahmezeit As String, Optional ByVal NurDatum As Boolean = False)
         Dim Datum As Byte() = Text.Encoding.ASCII.GetBytes(Aufnahmezeit & Chr(0))
         Dim Exif As New IO.MemoryStream
         Dim Tiff As New IO.BinaryWriter(Exif)
         Tiff.Write(Text.Encoding.ASCII.GetBytes("Exif" & Chr(0) & Chr(0) & "II*" & Chr(0)))
         Tiff.Write(8)
-        Tiff.Write(CShort(7))
-        ' Make, Model, Orientation, XResolution, YResolution, ResolutionUnit, DateTime
-        Eintrag(Tiff, &H10F, 2, 4, &H636261)
-        Eintrag(Tiff, &H110, 2, 4, &H636261)
-        Eintrag(Tiff, &H112, 3, 1, 1)
-        Eintrag(Tiff, &H11A, 5, 1, 98)
-        Eintrag(Tiff, &H11B, 5, 1, 98)
-        Eintrag(Tiff, &H128, 3, 1, 2)
-        Eintrag(Tiff, &H132, 2, Datum.Length, 106)
-        Tiff.Write(0)
-        Tiff.Write(72)
-        Tiff.Write(1)
+        If NurDatum Then
+            Tiff.Write(CShort(1))
+            Eintrag(Tiff, &H132, 2, Datum.Length, 26)
+            Tiff.Write(0)
+        Else
+            Tiff.Write(CShort(7))
+            ' Make, Model, Orientation, XResolution, YResolution, ResolutionUnit, DateTime
+            Eintrag(Tiff, &H10F, 2, 4, &H636261)
+            Eintrag(Tiff, &H110, 2, 4, &H636261)
+            Eintrag(Tiff, &H112, 3, 1, 1)
+            Eintrag(Tiff, &H11A, 5, 1, 98)
+            Eintrag(Tiff, &H11B, 5, 1, 98)
+            Eintrag(Tiff, &H128, 3, 1, 2)
+            Eintrag(Tiff, &H132, 2, Datum.Length, 106)
+            Tiff.Write(0)
+            Tiff.Write(72)
+            Tiff.Write(1)
+        End If
         Tiff.Write(Datum)
 
         Dim Jpeg As New IO.MemoryStream
