@@ -53,16 +53,24 @@ Public Class Einstellungen
             If Not System.IO.File.Exists(FilePath) = True Then
                 Return -1   ' Datei existiert nicht
             End If
-            Dim myStreamReader As New System.IO.StreamReader(FilePath)
-            Dim xs As New XmlSerializer(GetType(Einstellungen))
+            Using myStreamReader As New System.IO.StreamReader(FilePath)
+                Dim xs As New XmlSerializer(GetType(Einstellungen))
 
-            Load_obj = xs.Deserialize(myStreamReader)
-            myStreamReader.Close()
+                Load_obj = xs.Deserialize(myStreamReader)
+            End Using
             Return 0
 
         Catch
             Return -2
         End Try
+    End Function
+    ''' <summary>
+    ''' The entries of a list: up to its first empty slot, or all slots when none is empty.
+    ''' </summary>
+    Public Shared Function Anzahl(Of T)(ByVal Liste As T()) As Integer
+        Dim Ende As Integer = Array.IndexOf(Liste, Nothing)
+        If Ende < 0 Then Return Liste.Length
+        Return Ende
     End Function
     Private Function App_Path() As String
         Return System.Windows.Forms.Application.StartupPath & "\"

@@ -147,9 +147,7 @@ Public Class FoEinstellungen
 
         ElbGewaesser.ListboxName = "Gewässer"
 
-        ' If no slot is Nothing, IndexOf returns -1 and the loop adds nothing, so a completely
-        ' full array shows as empty.
-        For iZaehler = 0 To Array.IndexOf(einst.Gewaesser, Nothing) - 1
+        For iZaehler = 0 To Einstellungen.Anzahl(einst.Gewaesser) - 1
             ElbGewaesser.Items.Add(einst.Gewaesser(iZaehler))
         Next
 
@@ -170,7 +168,7 @@ Public Class FoEinstellungen
 
         ElbFischarten.ListboxName = "Fischart"
 
-        For iZaehler = 0 To Array.IndexOf(einst.Fische, Nothing) - 1
+        For iZaehler = 0 To Einstellungen.Anzahl(einst.Fische) - 1
 
             ' Written as "Name; Faktor" so that SplitFische can split and trim it back on close.
             sBuf = einst.Fische(iZaehler).Fisch & "; " & einst.Fische(iZaehler).Korpulenz
@@ -189,7 +187,7 @@ Public Class FoEinstellungen
 
         ElbKoeder.ListboxName = "Köder"
 
-        For iZaehler = 0 To Array.IndexOf(einst.Koeder, Nothing) - 1
+        For iZaehler = 0 To Einstellungen.Anzahl(einst.Koeder) - 1
             ElbKoeder.Items.Add(einst.Koeder(iZaehler))
         Next
 
@@ -206,11 +204,10 @@ Public Class FoEinstellungen
 
         result = BilderKatalog.ShowDialog()
 
-        TbBilderKatalog.Text = BilderKatalog.SelectedPath
+        If result = DialogResult.OK Then
+            TbBilderKatalog.Text = BilderKatalog.SelectedPath
+        End If
 
     End Sub
 
-    Private Sub TbBilderKatalog_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TbBilderKatalog.Validated
-        MsgBox("Validated")
-    End Sub
 End Class

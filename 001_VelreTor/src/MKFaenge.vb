@@ -46,9 +46,8 @@ Public Class MKFaenge
         Dim i As Integer
         ClGewaesser.Items.Clear()
         ' The settings arrays are read from index 0 up to the first Nothing, and entries after it
-        ' are ignored. An array with no Nothing at all gives an empty list, because IndexOf then
-        ' returns -1.
-        For i = 0 To Array.IndexOf(einst.Gewaesser, Nothing) - 1
+        ' are ignored. An array with no Nothing at all is read whole.
+        For i = 0 To Einstellungen.Anzahl(einst.Gewaesser) - 1
             ClGewaesser.Items.Add(einst.Gewaesser(i))
         Next i
 
@@ -56,7 +55,7 @@ Public Class MKFaenge
     Sub FillComboFische()
         Dim i As Integer
         ClFischart.Items.Clear()
-        For i = 0 To Array.IndexOf(einst.Fische, Nothing) - 1
+        For i = 0 To Einstellungen.Anzahl(einst.Fische) - 1
             ClFischart.Items.Add(einst.Fische(i).Fisch)
         Next i
 
@@ -64,7 +63,7 @@ Public Class MKFaenge
     Sub FillComboKoeder()
         Dim i As Integer
         ClKoeder.Items.Clear()
-        For i = 0 To Array.IndexOf(einst.Koeder, Nothing) - 1
+        For i = 0 To Einstellungen.Anzahl(einst.Koeder) - 1
             ClKoeder.Items.Add(einst.Koeder(i))
         Next i
 
@@ -698,7 +697,7 @@ Public Class MKFaenge
         Dim Korpulenz As Single
         Dim i As Integer
         Dim ok As Boolean = False
-        For i = 0 To Array.IndexOf(einst.Fische, Nothing) - 1
+        For i = 0 To Einstellungen.Anzahl(einst.Fische) - 1
             If einst.Fische(i).Fisch = Fischart Then
                 Korpulenz = einst.Fische(i).Korpulenz
                 ok = True

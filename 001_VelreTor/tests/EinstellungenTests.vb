@@ -46,4 +46,28 @@ Public Class EinstellungenTests
         Assert.Equal(New Object() {"See", "Fluss"}, Gewaesser)
         Assert.Equal(New Object() {"Hecht; 1,5", "Zander; 1,2", "Aal; 1"}, Fischarten)
     End Sub
+
+    <Fact>
+    Public Sub EineVolleListeUndEinAbgebrochenerOrdnerdialogBleibenErhalten()
+        Dim Pfad As String = Ordner()
+        Dim Gewaesser As String() = Enumerable.Range(1, 31).Select(Function(i) "Gewässer " & i).ToArray()
+        Einstellungen(DatenDatei(Pfad, Pfad), Gewaesser)
+        Dim Form As MKFaenge = Starten()
+        Assert.Equal(Gewaesser, Form.ClGewaesser.Items.Cast(Of String).ToArray())
+
+        Dim Liste As String() = Nothing
+        Dim Katalog As String = Nothing
+        ImDialog(Of FoEinstellungen)(
+            Sub(d)
+                Liste = d.ElbGewaesser.LbEintraege.Items.Cast(Of String).ToArray()
+                ImDialog(Of Windows.Forms.Form)(Sub(Ordnerwahl) Ordnerwahl.Close())
+                d.BuAuswahl.PerformClick()
+                Katalog = d.TbBilderKatalog.Text
+                d.BuOK.PerformClick()
+            End Sub)
+        Form.ToolStripEinstellungen.PerformClick()
+        Assert.Equal(Gewaesser, Liste)
+        Assert.Equal(Pfad, Katalog)
+        Assert.Equal(Gewaesser, Form.ClGewaesser.Items.Cast(Of String).ToArray())
+    End Sub
 End Class

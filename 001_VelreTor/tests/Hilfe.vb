@@ -112,13 +112,14 @@ Module Hilfe
     End Sub
 
     ''' <summary>
-    ''' Runs Aktion on the dialog of type T once it is open; the caller then opens it modally.
+    ''' Runs Aktion on the newest open form of type T once it is open; the caller then opens it
+    ''' modally. A common dialog of Mono's is a Form, closed as Abbrechen.
     ''' </summary>
     Public Sub ImDialog(Of T As Form)(ByVal Aktion As Action(Of T))
         Dim Uhr As New System.Windows.Forms.Timer
         Uhr.Interval = 100
         AddHandler Uhr.Tick, Sub()
-                                 Dim Dialog As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                 Dim Dialog As T = Application.OpenForms.OfType(Of T)().LastOrDefault()
                                  If Uhr.Enabled AndAlso Dialog IsNot Nothing AndAlso Dialog.Visible Then
                                      Uhr.Stop()
                                      ' Xvfb has no window manager that would activate it
