@@ -240,9 +240,9 @@ Public Class MKFaenge
     Private Function FileOeffnen() As Integer
         Dim Ret As DialogResult
 
-        ' The current data is written to the path shown in TbDatei before the dialog opens. This
+        ' The current data is written to the current data file before the dialog opens. This
         ' happens whether or not anything changed, and even if the dialog is then cancelled.
-        CSVDaten.Filename = TbDatei.Text
+        CSVDaten.Filename = einst.Datei
         CSVDaten.SpeichernKomplett()
 
         Dim Oeffnen As New OpenFileDialog()
