@@ -408,7 +408,7 @@ Public Class MKFaenge
             DGBesuche.Rows.RemoveAt(DGBesuche.CurrentCell.RowIndex)
             ClearRowBesuche = False
             Modified = True
-            FaengeAnzeigen(0)
+            FaengeAnzeigen(DGBesuche.CurrentCellAddress.Y)
         Else
             Call FehlermeldungAnzeigen(Nothing, 0, 0, "Es ist keine Zeile angewählt")
 

@@ -60,10 +60,13 @@ Public Class TabellenTests
         Assert.Equal("9:00", Daten(0).Endezeit)
         Assert.Equal("2.4.2009", Daten(1).Datum)
 
-        Klicken(Form.DGBesuche, 0, 0)
+        ' the last row goes; the visit above it, with its catch, is then the current one
+        Klicken(Form.DGBesuche, 2, 0)
         Form.BuRemoveBesuch.PerformClick()
+        Assert.Equal(1, Form.DGBesuche.CurrentCell.RowIndex)
+        Assert.Equal("8:34", Form.DGFaenge.Rows(0).Cells(0).Value)
         Form.ToolStripButtonSichern.PerformClick()
-        Assert.Equal(New String() {"2.4.2009", "1.4.2009"}, Gesichert().Cast(Of Besuch).Select(Function(b) b.Datum).ToArray())
+        Assert.Equal(New String() {"3.4.2009", "2.4.2009"}, Gesichert().Cast(Of Besuch).Select(Function(b) b.Datum).ToArray())
     End Sub
 
     <Fact>
