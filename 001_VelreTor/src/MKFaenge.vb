@@ -567,7 +567,10 @@ Public Class MKFaenge
 
 
         Catch ex As Exception
-
+            ' The catch could not be stored, so its row goes again.
+            ClearRowFaenge = True
+            DGFaenge.Rows.RemoveAt(0)
+            ClearRowFaenge = False
         End Try
 
     End Sub
