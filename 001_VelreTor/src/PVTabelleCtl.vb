@@ -72,8 +72,9 @@ Public Class PVTabelleCtl
         ' table only gets the placeholder text.
         If Tabelle.Count = 0 Then
             With e.Graphics
-                .DrawString("PVTabelle", New Font("Arial", 14, FontStyle.Bold), Brushes.Black, 10, 10)
-                .Dispose()
+                Using Schrift As New Font("Arial", 14, FontStyle.Bold)
+                    .DrawString("PVTabelle", Schrift, Brushes.Black, 10, 10)
+                End Using
             End With
         Else
             print(e.Graphics, 0, 0, 10)
@@ -295,6 +296,9 @@ Public Class PVTabelleCtl
             Yp1 = Z1 + Tabelle.Count * v_Zeilenhoehe
             g.DrawString(CStr(Messwert), SchriftFett, Brushes.Black, Xp1, Yp1, format)
         Next
+        Schrift.Dispose()
+        SchriftFett.Dispose()
+        format.Dispose()
     End Sub
 
 End Class
