@@ -38,7 +38,17 @@ namespace WindowsApplication1
         public int MinutenTeilung
         {
             get { return mTeilung; }
-            set { mTeilung = value; }
+            set
+            {
+                // Each side holds 60 / MinutenTeilung / 4 minute cells, so 1 to 15 give at least one.
+                if (value < 1 || value > 15)
+                {
+                    throw new ArgumentOutOfRangeException("value");
+                }
+                mTeilung = value;
+                CalcRects();
+                this.Invalidate();
+            }
         }
 
         public DateTime Time
@@ -75,27 +85,27 @@ namespace WindowsApplication1
         }
         protected override void OnPaint(PaintEventArgs e)
         {
-            Pen p = new Pen(Color.Black);
+            Pen p = Pens.Black;
             if (AmPm == Tageszeit.vormittag)
             {
-                e.Graphics.FillRectangle(new SolidBrush(SystemColors.ControlDark), rectsAm[(int)Tageszeit.vormittag]);
-                e.Graphics.FillRectangle(new SolidBrush(SystemColors.ControlDark), rectsStunden[Std]);
+                e.Graphics.FillRectangle(SystemBrushes.ControlDark, rectsAm[(int)Tageszeit.vormittag]);
+                e.Graphics.FillRectangle(SystemBrushes.ControlDark, rectsStunden[Std]);
             }
             if (AmPm == Tageszeit.nachmittag)
             {
-                e.Graphics.FillRectangle(new SolidBrush(SystemColors.ControlDark), rectsAm[(int)Tageszeit.nachmittag]);
+                e.Graphics.FillRectangle(SystemBrushes.ControlDark, rectsAm[(int)Tageszeit.nachmittag]);
                 // This indexing assumes Std and AmPm always agree: Std is in 0..11 in the morning
                 // and in 12..23 in the afternoon. Any path that changes one must keep the other in
                 // step.
-                e.Graphics.FillRectangle(new SolidBrush(SystemColors.ControlDark), rectsStunden[Std - 12]);
+                e.Graphics.FillRectangle(SystemBrushes.ControlDark, rectsStunden[Std - 12]);
             }
             // Every fifth minute is shaded as a tick mark. The selected minute is painted
             // afterwards so that it stays visible when it falls on a tick.
             for (int i = 0; i < 60; i = i + 5)
             {
-                e.Graphics.FillRectangle(new SolidBrush(Color.LightGray), rectsMinuten[i]);
+                e.Graphics.FillRectangle(Brushes.LightGray, rectsMinuten[i]);
             }
-            e.Graphics.FillRectangle(new SolidBrush(SystemColors.ControlDark), rectsMinuten[Min]);
+            e.Graphics.FillRectangle(SystemBrushes.ControlDark, rectsMinuten[Min]);
             e.Graphics.DrawRectangles(p, rectsAm);
             e.Graphics.DrawRectangles(p, rectsStunden);
             e.Graphics.DrawRectangles(p, rectsMinuten);
@@ -104,7 +114,7 @@ namespace WindowsApplication1
         }
         private void paintTexts(Graphics Graph)
         {
-            SolidBrush b = new SolidBrush(SystemColors.WindowText);
+            Brush b = SystemBrushes.WindowText;
             // AmPm
             Graph.DrawString("vormittags", fontNumbers, b, rectsAm[(int)Tageszeit.vormittag].Location);
             Graph.DrawString("nachmittags", fontNumbers, b, rectsAm[(int)Tageszeit.nachmittag].Location);
@@ -127,7 +137,10 @@ namespace WindowsApplication1
             {
                 // The label area is cleared with BackColor before drawing, so the hover number
                 // stays readable over the cell outline.
-                Graph.FillRectangle(new SolidBrush(this.BackColor), CursorPoint.X + 1, CursorPoint.Y + 1, Convert.ToInt16(BasicUnit / 1.8), Convert.ToInt16(BasicUnit / 1.8));
+                using (SolidBrush Hintergrund = new SolidBrush(this.BackColor))
+                {
+                    Graph.FillRectangle(Hintergrund, CursorPoint.X + 1, CursorPoint.Y + 1, Convert.ToInt16(BasicUnit / 1.8), Convert.ToInt16(BasicUnit / 1.8));
+                }
             }
             Graph.DrawString(MinutenText, fontNumbers, b, CursorPoint);
         }
@@ -147,7 +160,12 @@ namespace WindowsApplication1
             buVisible.Height = BasicUnit;
             Point p = new System.Drawing.Point(5 * Rand + 6 * BasicUnit, 5 * Rand + 6 * BasicUnit);
             buVisible.Location = p;
-            fontNumbers = new System.Drawing.Font("Arial", BasicUnit / 3);
+            if (fontNumbers != null)
+            {
+                fontNumbers.Dispose();
+            }
+            // At least 1 point, so that a very low control still gets a font.
+            fontNumbers = new System.Drawing.Font("Arial", Math.Max(1, BasicUnit / 3));
             //AM
             AM = new Size(BasicUnit * 3, Convert.ToInt16(BasicUnit * 3 / 2));
             p = new Point(3 * Rand + 2 * BasicUnit, 3 * Rand + 2 * BasicUnit);
