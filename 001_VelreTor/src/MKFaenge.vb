@@ -274,7 +274,6 @@ Public Class MKFaenge
     ''' </summary>
     Private Function Laden() As Integer
         Dim Ret As Integer
-        Dim fd As New FolderBrowserDialog
         ' Separator, file name and target collection must all be set before LadenKomplett.
         CSVDaten.Trennzeichen = ";"c
         CSVDaten.Filename = einst.Datei
@@ -802,7 +801,6 @@ Public Class MKFaenge
     End Sub
 
     Private Sub BuBildSuchen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuBildSuchen.Click
-        Dim PictureList As New ArrayList
         ' Pictures are searched by the date of the current visit, taken from column 0.
         Bilder.SucheBilder(DGBesuche.Rows(DGBesuche.CurrentRow.Index).Cells(0).Value)
         PbBild.ImageLocation = Bilder.getCurrent
@@ -863,7 +861,7 @@ Public Class MKFaenge
 
     End Sub
     Private grossesBild As Boolean = False
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuAnzeigewechsel.Click
+    Private Sub BuAnzeigewechsel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuAnzeigewechsel.Click
         If grossesBild Then
             'Bild verkleinern
 
