@@ -30,7 +30,7 @@ Public Class PVTabelleCl
 		V_Zeilennamen.Clear()
 	End Sub
 
-	Public Property [SummeDerSpalten]() As ZeilenSt
+	Public Property SummeDerSpalten() As ZeilenSt
 		Get
 			Return v_SummederSpalten
 		End Get
@@ -39,7 +39,7 @@ Public Class PVTabelleCl
 		End Set
 	End Property
 
-	Public Property [Wertenamen]() As ArrayList
+	Public Property Wertenamen() As ArrayList
 		Get
 			Return v_Wertenamen
 		End Get
@@ -82,7 +82,7 @@ Public Class PVTabelleCl
 
 	Public Sub addZeile(ByVal Zeilenname As String)
 		Dim neueZeile As New ZeilenSt
-		Dim neueSpalteen As New SpalteCl
+		Dim neueSpalten As New SpalteCl
 		Dim nullListe As New Wertecl
 		Dim neueSpalte As SpaltenSt
 		Dim idx As Integer
@@ -97,15 +97,15 @@ Public Class PVTabelleCl
 		    neueSpalte = New SpaltenSt
 		    neueSpalte.Spaltenname = v_Spaltennamen.Item(idx)
 		    neueSpalte.Werte = nullListe
-		    neueSpalteen.add(neueSpalte)
+		    neueSpalten.add(neueSpalte)
 		Next
-		neueZeile.Spalten = neueSpalteen
+		neueZeile.Spalten = neueSpalten
 		neueZeile.SummenDerZeile.Spaltenname = "Summe"
 		neueZeile.SummenDerZeile.Werte = nullListe
 		list.add(neueZeile)
 	End Sub
 
-	Default Public Property [item](ByVal Index As Integer) As ZeilenSt
+	Default Public Property Item(ByVal Index As Integer) As ZeilenSt
 		Get
 			Return CType(Me.List(Index), ZeilenSt)
 		End Get
@@ -118,13 +118,12 @@ Public Class PVTabelleCl
 		Dim neueSpalte As New SpaltenSt
 		Dim ZeilIdx As Integer
 		Dim idx As Integer
-		Dim NeueWerteCl As New Wertecl
+		Dim neueGesamtsumme As New Wertecl
 		Dim idxSpalte As Integer
 		Dim altesSpalte As SpaltenSt
-		Dim altesZeile As ZeilenSt
-		Dim neueWerteCl1 As New Wertecl
-		Dim neueWerteCl2 As New Wertecl
-		Dim neueWerteCl3 As New Wertecl
+		Dim neueZellwerte As New Wertecl
+		Dim neueSpaltensumme As New Wertecl
+		Dim neueZeilensumme As New Wertecl
 		Dim neueZeileMitSumme As ZeilenSt
 
 		' Every value list is sized from Wertenamen.Count when a row or column is created, so
@@ -149,31 +148,30 @@ Public Class PVTabelleCl
 		' addTo adds the row before the column, so addSpalte always finds at least one row to
 		' extend.
 		altesSpalte = CType(Me.List(ZeilIdx).spalten.item(idxSpalte), SpaltenSt)
-		altesZeile = CType(Me.List(ZeilIdx), ZeilenSt)
 		' Example with two value names: after addTo("A","X",{3,4}) and addTo("A","Y",{1,1}), cell
 		' A/X is {3,4}, column sum X is {3,4}, row sum A is {4,5} and the grand total is {4,5}.
 		For idx = 0 To v_Wertenamen.Count - 1
-		    '    ' Zeilensumme 1
-		    neueWerteCl1.add(altesSpalte.Werte.item(idx) + Werte.item(idx))
+		    '    ' Zellwert 1
+		    neueZellwerte.add(altesSpalte.Werte.item(idx) + Werte.item(idx))
 		    '    ' Spaltensumme 1
-		    neueWerteCl2.add(v_SummederSpalten.Spalten.item(idxSpalte).Werte.item(idx) + Werte.item(idx))
+		    neueSpaltensumme.add(v_SummederSpalten.Spalten.item(idxSpalte).Werte.item(idx) + Werte.item(idx))
 		    '    ' Summenzeilesumme 1
-		    neueWerteCl3.add(Me.List(ZeilIdx).summenderzeile.werte(idx) + Werte.item(idx))
+		    neueZeilensumme.add(Me.List(ZeilIdx).summenderzeile.werte(idx) + Werte.item(idx))
 		    '   ' Summe der Summe 1 der Spalten/Zeilen -Summe
-		    NeueWerteCl.add(v_SummederSpalten.SummenDerZeile.Werte.item(idx) + Werte.item(idx))
+		    neueGesamtsumme.add(v_SummederSpalten.SummenDerZeile.Werte.item(idx) + Werte.item(idx))
 		Next
 		'neue Spalten
 		neueSpalte = New SpaltenSt
 		' Cells get a new Wertecl instead of being written in place. The zero list shared by a new
 		' row or column therefore stays all zero.
-		neueSpalte.Werte = neueWerteCl1
+		neueSpalte.Werte = neueZellwerte
 		neueSpalte.Spaltenname = altesSpalte.Spaltenname
 		' Spalten is a SpalteCl reference, so setting its item changes the stored row directly.
 		Me.List(ZeilIdx).spalten.item(idxSpalte) = neueSpalte
 		'neue Zeilen Summe
 		neueSpalte = New SpaltenSt
 		neueSpalte.Spaltenname = "Summe"
-		neueSpalte.Werte = neueWerteCl3
+		neueSpalte.Werte = neueZeilensumme
 		'neue Zeile
 		neueZeileMitSumme = New ZeilenSt
 		neueZeileMitSumme.Zeilenname = Me.List(ZeilIdx).zeilenname
@@ -185,13 +183,13 @@ Public Class PVTabelleCl
 		'' neue Spalten Summe
 		neueSpalte = New SpaltenSt
 		neueSpalte.Spaltenname = altesSpalte.Spaltenname
-		neueSpalte.Werte = neueWerteCl2
+		neueSpalte.Werte = neueSpaltensumme
 		' v_SummederSpalten is a field, so its members are assigned in place.
 		v_SummederSpalten.Spalten.item(idxSpalte) = neueSpalte
 		'' neue Gesamtsumme
 		neueSpalte = New SpaltenSt
 		neueSpalte.Spaltenname = "gesamt"
-		neueSpalte.Werte = NeueWerteCl
+		neueSpalte.Werte = neueGesamtsumme
 		v_SummederSpalten.SummenDerZeile = neueSpalte
 		Return 0
 	End Function
@@ -216,16 +214,16 @@ End Class
 Public Class SpalteCl
 	Inherits System.Collections.CollectionBase
 
-	Default Public Property item(ByVal index As Integer) As pvtabellecl.SpaltenSt
+	Default Public Property item(ByVal index As Integer) As PVTabelleCl.SpaltenSt
 		Get
-			Return CType(Me.list(index), pvtabellecl.SpaltenSt)
+			Return CType(Me.list(index), PVTabelleCl.SpaltenSt)
 		End Get
-		Set(ByVal Value As pvtabellecl.SpaltenSt)
+		Set(ByVal Value As PVTabelleCl.SpaltenSt)
 			Me.list(index) = Value
 		End Set
 	End Property
 
-	Public Sub add(ByVal Value As pvtabellecl.SpaltenSt)
+	Public Sub add(ByVal Value As PVTabelleCl.SpaltenSt)
 		list.add(Value)
 	End Sub
 End Class
