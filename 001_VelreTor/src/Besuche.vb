@@ -26,7 +26,7 @@ Public Class Besuche
     ''' at least one entry.
     ''' </summary>
     Public Sub Sortieren()
-        Dim KopieBesuch As New Besuch
+        Dim KopieBesuch As Besuch
         Dim EinzelBesuch As Besuch
 
         KopieBesuch = CType(List(0), Besuch)

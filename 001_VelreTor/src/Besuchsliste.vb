@@ -65,10 +65,9 @@ Public Class Besuchsliste
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim g As Graphics = e.Graphics
         PvTabelleCtl1.print(e.Graphics, 50, 20, 8)
         Using Schrift As New Drawing.Font("Arial", 14, Drawing.FontStyle.Bold)
-            g.DrawString("Besuche", Schrift, Brushes.Black, 10, 10)
+            e.Graphics.DrawString("Besuche", Schrift, Brushes.Black, 10, 10)
         End Using
     End Sub
 

@@ -47,14 +47,14 @@ Friend Class BilderCl
 
     Public Sub SucheBilder(ByVal Datum As DateTime)
         Dim BildFile As BildStr
-        Dim strFile(100) As String
-        Dim propItem(256) As System.Drawing.Imaging.PropertyItem
+        Dim strFile() As String
+        Dim propItem() As System.Drawing.Imaging.PropertyItem
         Dim Datumseintrag As System.Drawing.Imaging.PropertyItem
         Dim mystr As String
         Dim Einzelbild As Bitmap
         Dim i As Integer
         Dim Dateiname As String
-        Dim Datuminfo As System.IO.FileInfo
+        Dim Dateiinfo As System.IO.FileInfo
         ' ein ASCII Byte wird in x2Byte UNICODE umkodiert.
         Try
             ' If the folder cannot be listed, the previous list and index stay as they were.
@@ -65,9 +65,9 @@ Friend Class BilderCl
 
         v_List.Clear()
         For Each Dateiname In strFile
-            Datuminfo = New System.IO.FileInfo(Dateiname)
+            Dateiinfo = New System.IO.FileInfo(Dateiname)
             ' Only these two spellings match, so other casings and .jpeg files are skipped.
-            If Datuminfo.Extension = ".jpg" Or Datuminfo.Extension = ".JPG" Then
+            If Dateiinfo.Extension = ".jpg" Or Dateiinfo.Extension = ".JPG" Then
                 Einzelbild = New Bitmap(Dateiname)
                 propItem = Einzelbild.PropertyItems
                 Einzelbild.Dispose()
@@ -131,15 +131,11 @@ Friend Class BilderCl
             myDate.tag = CInt(strSingle.Substring(i2 + 1, strSingle.Length - i2 - 1))
             strSingle = myDate.tag & "." & myDate.Monat & "." & myDate.Jahr
 
-            Dim strFull As String
-
-            strFull = strSingle & strZeit
-            Return DateTime.Parse(strFull)
+            Return DateTime.Parse(strSingle & strZeit)
         Catch
             ' Any failure yields 2000 ticks, early in year 1, so such pictures pass only the alle
             ' filter for any later search date.
-            Dim LastDate As New DateTime(2000, System.DateTimeKind.Utc)
-            Return LastDate
+            Return New DateTime(2000, System.DateTimeKind.Utc)
         End Try
 
     End Function

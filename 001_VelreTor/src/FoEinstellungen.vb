@@ -78,7 +78,7 @@ Public Class FoEinstellungen
 
         Dim Trennstelle As Int32
         Dim rCount As Int32
-        Dim sString, sString_2 As String
+        Dim sFisch, sKorpulenz As String
 
         ' Only a separator after the first character counts. A leading ";" takes the no-separator
         ' branch with factor 1.
@@ -96,15 +96,15 @@ Public Class FoEinstellungen
                 ' In der Liste wurde das Trennzeichen gefunden.
                 ' Fischname bestimmen (kann nun aufgeteilt werden)
                 '
-                sString = FischUndKorpulenz.Substring(0, Trennstelle).Trim
+                sFisch = FischUndKorpulenz.Substring(0, Trennstelle).Trim
 
                 ' Example "Hecht; 1,5": Trennstelle is 5 and rCount is 10 - 5 - 1 = 4, giving
                 ' "1,5" after Trim.
                 rCount = FischUndKorpulenz.Length - Trennstelle - 1
 
-                sString_2 = FischUndKorpulenz.Substring(Trennstelle + 1, rCount).Trim
+                sKorpulenz = FischUndKorpulenz.Substring(Trennstelle + 1, rCount).Trim
 
-                SplitFische.Korpulenz = sString_2
+                SplitFische.Korpulenz = sKorpulenz
 
 
 
@@ -113,12 +113,12 @@ Public Class FoEinstellungen
                 '   In der Liste wurde kein Trennzeichen gefunden.
                 '   Korpulenzfaktor auf 1 setzen
 
-                sString = FischUndKorpulenz
+                sFisch = FischUndKorpulenz
                 SplitFische.Korpulenz = 1
 
             End If
 
-            SplitFische.Fisch = sString
+            SplitFische.Fisch = sFisch
 
 
         Catch
