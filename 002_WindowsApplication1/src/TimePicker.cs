@@ -12,7 +12,7 @@ namespace WindowsApplication1
         private int Rand = 2;
         private int mTeilung = 1;
         private string MinutenText = "";
-        private Point CursorPoint = new System.Drawing.Point(0, 0);
+        private Point CursorPoint = new Point(0, 0);
         private Size Stunde, AM, MinuteHor, MinuteVert;
         private int BasicUnit;
         // Rectangles
@@ -57,8 +57,7 @@ namespace WindowsApplication1
             {
                 // Only the hour and minute carry meaning. The date part is fixed, and Std must be
                 // in 0..23 or the constructor throws.
-                DateTime d1 = new DateTime(2000, 1, 1, Std, Min, 0);
-                return d1;
+                return new DateTime(2000, 1, 1, Std, Min, 0);
             }
             set
             {
@@ -121,16 +120,16 @@ namespace WindowsApplication1
             // Stunden
             for (int i = 0; i < 12; i++)
             {
-                string so;
+                string StundenText;
                 if (AmPm == Tageszeit.vormittag)
                 {
-                    so = Convert.ToString(i);
+                    StundenText = Convert.ToString(i);
                 }
                 else
                 {
-                    so = Convert.ToString(i + 12);
+                    StundenText = Convert.ToString(i + 12);
                 }
-                Graph.DrawString(so, fontNumbers, b, rectsStunden[i].Location);
+                Graph.DrawString(StundenText, fontNumbers, b, rectsStunden[i].Location);
             }
             // Minuten
             if (MinutenText != "")
@@ -154,23 +153,23 @@ namespace WindowsApplication1
         {
             // BasicUnit is computed with the Rand value from before this call, because Rand is
             // only reassigned on the next line.
-            BasicUnit = Convert.ToInt16((this.Height - 6 * Rand) / 7);
-            Rand = Convert.ToInt16(this.Height / 50);
+            BasicUnit = (this.Height - 6 * Rand) / 7;
+            Rand = this.Height / 50;
             buVisible.Width = BasicUnit;
             buVisible.Height = BasicUnit;
-            Point p = new System.Drawing.Point(5 * Rand + 6 * BasicUnit, 5 * Rand + 6 * BasicUnit);
+            Point p = new Point(5 * Rand + 6 * BasicUnit, 5 * Rand + 6 * BasicUnit);
             buVisible.Location = p;
             if (fontNumbers != null)
             {
                 fontNumbers.Dispose();
             }
             // At least 1 point, so that a very low control still gets a font.
-            fontNumbers = new System.Drawing.Font("Arial", Math.Max(1, BasicUnit / 3));
+            fontNumbers = new Font("Arial", Math.Max(1, BasicUnit / 3));
             //AM
-            AM = new Size(BasicUnit * 3, Convert.ToInt16(BasicUnit * 3 / 2));
+            AM = new Size(BasicUnit * 3, BasicUnit * 3 / 2);
             p = new Point(3 * Rand + 2 * BasicUnit, 3 * Rand + 2 * BasicUnit);
             rectsAm[(int)Tageszeit.vormittag] = new Rectangle(p, AM);
-                    p = new Point(3 * Rand + 2 * BasicUnit, 3 * Rand + 2 * BasicUnit + Convert.ToInt16(BasicUnit * 3 / 2));
+            p = new Point(3 * Rand + 2 * BasicUnit, 3 * Rand + 2 * BasicUnit + BasicUnit * 3 / 2);
             rectsAm[(int)Tageszeit.nachmittag] = new Rectangle(p, AM);
             //Stunden
             Stunde = new Size(BasicUnit, BasicUnit);
@@ -199,9 +198,9 @@ namespace WindowsApplication1
                 rectsStunden[i] = new Rectangle(p, Stunde);
             }
             //Minuten
-            int MLänge = Convert.ToInt16((this.Height - 4 * Rand - 2 * BasicUnit) / (60 / mTeilung / 4));
-            MinuteHor = new Size(MLänge, Convert.ToInt16(BasicUnit));
-            MinuteVert = new Size(Convert.ToInt16(BasicUnit), MLänge);
+            int MLänge = (this.Height - 4 * Rand - 2 * BasicUnit) / (60 / mTeilung / 4);
+            MinuteHor = new Size(MLänge, BasicUnit);
+            MinuteVert = new Size(BasicUnit, MLänge);
             // The minute cells run clockwise. The top row starts at minute 53, so minute 0 sits at
             // top centre. The right column holds minutes 8 to 22, the bottom row holds 23 to 37
             // from right to left, and the left column holds 38 to 52 from bottom to top.
@@ -280,8 +279,7 @@ namespace WindowsApplication1
         }
         private void ZeitGeaendert()
         {
-            EventArgs e1 = new System.EventArgs();
-            OnTimeChanged(e1);
+            OnTimeChanged(new EventArgs());
         }
 
         protected virtual void OnTimeChanged(EventArgs e)
