@@ -407,7 +407,8 @@ Public Class MKFaenge
             DGBesuche.Rows.RemoveAt(DGBesuche.CurrentCell.RowIndex)
             ClearRowBesuche = False
             Modified = True
-            FaengeAnzeigen(DGBesuche.CurrentCellAddress.Y)
+            ' The catches of the visit that is now current; with no visit left the grid is emptied.
+            FaengeAnzeigen(If(DGBesuche.CurrentCell Is Nothing, 0, DGBesuche.CurrentCell.RowIndex))
         Else
             Call FehlermeldungAnzeigen(Nothing, 0, 0, "Es ist keine Zeile angewählt")
 

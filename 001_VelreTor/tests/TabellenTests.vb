@@ -67,6 +67,15 @@ Public Class TabellenTests
         Assert.Equal("8:34", Form.DGFaenge.Rows(0).Cells(0).Value)
         Form.ToolStripButtonSichern.PerformClick()
         Assert.Equal(New String() {"3.4.2009", "2.4.2009"}, Gesichert().Cast(Of Besuch).Select(Function(b) b.Datum).ToArray())
+
+        ' then the top row; the visit below it moves up and is current, with its catch
+        Klicken(Form.DGBesuche, 0, 2)
+        Form.BuRemoveBesuch.PerformClick()
+        Assert.Equal(0, Form.DGBesuche.CurrentCell.RowIndex)
+        Assert.Equal("8:34", Form.DGFaenge.Rows(0).Cells(0).Value)
+        ' with the only visit gone, the catch grid is empty
+        Form.BuRemoveBesuch.PerformClick()
+        Assert.Equal(0, Form.DGFaenge.Rows.Count)
     End Sub
 
     <Fact>
